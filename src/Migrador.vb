@@ -102,9 +102,10 @@ Public Class Migrador
             'con los archivos dentro de la carpeta se genera el motor de datos para enlazar
             'todas las relaciones
 
+            ' The earlier tables are dropped first, so loading again shows only this folder's rows.
+            Me.DSMigrador.Tables.Clear()
             Me.DSMigrador.Merge(New DBF(txtCarpeta.Text).GetInfo("LINEAS"))
-            ' Each call reads one file from the folder. The dataset is never cleared, so loading
-            ' again merges into the rows already there.
+            ' Each call reads one file from the folder.
             Me.DSMigrador.Merge(New DBF(txtCarpeta.Text).GetInfo("ARTICU"))
             Me.DSMigrador.Merge(New DBF(txtCarpeta.Text).GetInfo("CODPOS"))
             Me.DSMigrador.Merge(New DBF(txtCarpeta.Text).GetInfo("ZONAS"))
