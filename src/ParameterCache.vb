@@ -6,7 +6,7 @@ Imports System.Data.Common
 ''' </summary>
 Public NotInheritable Class ParameterCache
 
-    Private Shared _cache As System.Collections.Hashtable = System.Collections.Hashtable.Synchronized(New System.Collections.Hashtable())
+    Private Shared _cache As Hashtable = Hashtable.Synchronized(New Hashtable())
 
     ''' <summary>
     ''' Devuelve una copia del juego guardado, o Nothing si todavía no se descubrió.
