@@ -127,8 +127,8 @@ Public Class DataAccess
         myProvider = DbProviderFactories.GetFactory("System.Data.SqlClient")
         myConnection = myProvider.CreateConnection()
 
-        'Conectar con la cadena
-        myConnection.ConnectionString = cadena
+        'Conectar con la cadena configurada con ese nombre, o con la cadena misma si no hay ninguna
+        myConnection.ConnectionString = If(myConnectionSettings Is Nothing, cadena, myConnectionSettings.ConnectionString)
     End Sub
 
     Private Sub CrearCadena(ByVal dataSource As String, ByVal baseDeDatos As String, ByVal usuario As String, ByVal pwd As String)
@@ -186,10 +186,12 @@ Public Class DataAccess
 
     Public Sub CommitTransaction()
         myTransaction.Commit()
+        myTransaction = Nothing
     End Sub
 
     Public Sub RollbakTransaction()
         myTransaction.Rollback()
+        myTransaction = Nothing
     End Sub
 
 #End Region
@@ -197,8 +199,8 @@ Public Class DataAccess
 #Region "Sin Procedimientos"
 
     ''' <summary>
-    ''' Always closes the connection afterwards, even one opened earlier with OpenConection.
-    ''' GetDataTable behaves differently.
+    ''' Closes the connection afterwards, even one opened earlier with OpenConection, unless a
+    ''' transaction is under way on it. GetDataTable behaves differently.
     ''' </summary>
     Public Function GetDataSet(ByVal query As String) As DataSet
         Try
@@ -221,7 +223,7 @@ Public Class DataAccess
         Catch ex As Exception
             Throw ex
         Finally
-            myConnection.Close()
+            If myTransaction Is Nothing Then myConnection.Close()
         End Try
 
     End Function
@@ -302,12 +304,12 @@ Public Class DataAccess
         Catch ex As Exception
             Throw ex
         Finally
-            myConnection.Close()
+            If myTransaction Is Nothing Then myConnection.Close()
         End Try
     End Function
 
     ''' <summary>
-    ''' The connection is always closed afterwards.
+    ''' The connection is closed afterwards, unless a transaction is under way on it.
     ''' </summary>
     Public Sub Execute(ByVal sp As String, ByVal type As CommandType)
         Try
@@ -329,7 +331,7 @@ Public Class DataAccess
         Catch ex As Exception
             Throw ex
         Finally
-            myConnection.Close()
+            If myTransaction Is Nothing Then myConnection.Close()
         End Try
     End Sub
 

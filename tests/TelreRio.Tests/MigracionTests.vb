@@ -119,4 +119,29 @@ Public Class MigracionTests
         f.Close()
     End Sub
 
+    ' DataAccess, por el que pasa toda la migración, toma sin cadena la configurada.
+    <Fact>
+    Public Sub DataAccessSinCadenaTomaLaConfigurada()
+        Assert.Equal(Configuration.ConfigurationManager.ConnectionStrings("CadenaConexion").ConnectionString,
+                     New TelreRio.DataAccess().Connection.ConnectionString)
+    End Sub
+
+    ' Una transacción de DataAccess sigue abierta entre sentencias hasta confirmarla o deshacerla,
+    ' y lo que viene después corre fuera de ella.
+    <Theory>
+    <InlineData(True)>
+    <InlineData(False)>
+    Public Sub UnaTransaccionDeDataAccessSeConfirmaOSeDeshace(ByVal confirmar As Boolean)
+        Dim f As New TelreRio.Migrador()
+        Destino(f)
+        Dim datos As New TelreRio.DataAccess("Data Source=" & f.txtServidor.Text & ";Initial Catalog=SIGA;User Id=migra;Password=secreto")
+        datos.OpenConection()
+        datos.BeginTransaction()
+        datos.Execute("INSERT INTO Zonas (IdZonaAnterior, Descripcion) VALUES ('N', 'NORTE')", CommandType.Text)
+        Assert.Equal(1, CInt(datos.GetDataSet("SELECT COUNT(*) FROM Zonas").Tables(0).Rows(0)(0)))
+        If confirmar Then datos.CommitTransaction() Else datos.RollbakTransaction()
+        datos.ExecuteNonQuery("INSERT INTO Zonas (IdZonaAnterior, Descripcion) VALUES ('S', 'SUR')", CommandType.Text)
+        Assert.Equal(If(confirmar, {"N", "S"}, {"S"}), Filas(f, "SELECT IdZonaAnterior FROM Zonas ORDER BY idZona"))
+    End Sub
+
 End Class
