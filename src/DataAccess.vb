@@ -636,52 +636,57 @@ Public Class DataAccess
         Return myProvider.CreateDataAdapter
     End Function
 
-    Protected Overridable Function DiscoverParameterSet(ByVal connstr As String, ByVal cmdtext As String) As DbParameter()
+    ''' <summary>
+    ''' Discovery works on a copy of the command's connection: the ConnectionString of a connection
+    ''' that has been opened no longer shows the password, and the copy still has it.
+    ''' </summary>
+    Protected Overridable Function DiscoverParameterSet(ByVal conn As DbConnection, ByVal cmdtext As String) As DbParameter()
 
         Dim comBuilder As DbCommandBuilder
         Dim comSelector As DbCommand
-        Dim connAux = GetConnection(connstr)
+        Dim connAux As DbConnection = CType(conn, ICloneable).Clone()
         connAux.Open()
+        Try
+            Dim adaTemp As DbDataAdapter = myProvider.CreateDataAdapter
 
-        Dim adaTemp As DbDataAdapter = myProvider.CreateDataAdapter
-
-        adaTemp.SelectCommand = myProvider.CreateCommand
-        adaTemp.SelectCommand.Connection = connAux
-        ' The name before the first underscore is the table, the rest is the operation suffix.
-        ' "Clientes_U" gives table "Clientes" and suffix "U"; "Clientes_Det_I" gives table
-        ' "Clientes" and suffix "Det_I". With no underscore, IndexOf returns -1 and Substring
-        ' throws.
-        Dim tabla As String = cmdtext.Substring(0, cmdtext.IndexOf("_"))
-        Dim tipo As String = cmdtext.Substring(cmdtext.IndexOf("_") + 1, cmdtext.Length - cmdtext.IndexOf("_") - 1)
-        adaTemp.SelectCommand.CommandText = "SELECT * FROM " & tabla
-
-
-        comBuilder = myProvider.CreateCommandBuilder
-        comBuilder.DataAdapter = adaTemp
+            adaTemp.SelectCommand = myProvider.CreateCommand
+            adaTemp.SelectCommand.Connection = connAux
+            ' The name before the first underscore is the table, the rest is the operation suffix.
+            ' "Clientes_U" gives table "Clientes" and suffix "U"; "Clientes_Det_I" gives table
+            ' "Clientes" and suffix "Det_I". With no underscore, IndexOf returns -1 and Substring
+            ' throws.
+            Dim tabla As String = cmdtext.Substring(0, cmdtext.IndexOf("_"))
+            Dim tipo As String = cmdtext.Substring(cmdtext.IndexOf("_") + 1, cmdtext.Length - cmdtext.IndexOf("_") - 1)
+            adaTemp.SelectCommand.CommandText = "SELECT * FROM " & tabla
 
 
-        ' The suffix picks which generated command supplies the parameter list. Anything other
-        ' than exactly "I", "U" or "D" falls through to the insert parameters.
-        Select Case tipo
-            Case "I"
-                ' Passing True makes the builder name the parameters after the table columns
-                ' rather than by position.
-                adaTemp.InsertCommand = comBuilder.GetInsertCommand(True)
-                comSelector = adaTemp.InsertCommand
-            Case "U"
-                adaTemp.UpdateCommand = comBuilder.GetUpdateCommand(True)
-                comSelector = adaTemp.UpdateCommand
-            Case "D"
-                adaTemp.DeleteCommand = comBuilder.GetDeleteCommand(True)
-                comSelector = adaTemp.DeleteCommand
-            Case Else
-                adaTemp.InsertCommand = comBuilder.GetInsertCommand(True)
-                comSelector = adaTemp.InsertCommand
-        End Select
+            comBuilder = myProvider.CreateCommandBuilder
+            comBuilder.DataAdapter = adaTemp
 
-        ' The builder reads the table schema through this connection while generating the command,
-        ' so it can only be closed after that.
-        connAux.Close()
+
+            ' The suffix picks which generated command supplies the parameter list. Anything other
+            ' than exactly "I", "U" or "D" falls through to the insert parameters.
+            Select Case tipo
+                Case "I"
+                    ' Passing True makes the builder name the parameters after the table columns
+                    ' rather than by position.
+                    adaTemp.InsertCommand = comBuilder.GetInsertCommand(True)
+                    comSelector = adaTemp.InsertCommand
+                Case "U"
+                    adaTemp.UpdateCommand = comBuilder.GetUpdateCommand(True)
+                    comSelector = adaTemp.UpdateCommand
+                Case "D"
+                    adaTemp.DeleteCommand = comBuilder.GetDeleteCommand(True)
+                    comSelector = adaTemp.DeleteCommand
+                Case Else
+                    adaTemp.InsertCommand = comBuilder.GetInsertCommand(True)
+                    comSelector = adaTemp.InsertCommand
+            End Select
+        Finally
+            ' The builder reads the table schema through this connection while generating the command,
+            ' so it can only be closed after that.
+            connAux.Close()
+        End Try
 
         ' A VB array is declared with its upper bound, so Count - 1 gives exactly Count slots.
         ' Zero discovered parameters gives an empty array.
@@ -707,7 +712,7 @@ Public Class DataAccess
         commandParameters = ParameterCache.GetCachedParameters(cmd.Connection.ConnectionString, cmd.CommandText)
 
         If commandParameters Is Nothing Then
-            commandParameters = DiscoverParameterSet(cmd.Connection.ConnectionString, cmd.CommandText)
+            commandParameters = DiscoverParameterSet(cmd.Connection, cmd.CommandText)
             ParameterCache.CachedParameterSet(cmd.Connection.ConnectionString, cmd.CommandText) = commandParameters
             commandParameters = CType(ParameterCache.CloneParameters(commandParameters), DbParameter())
         End If
