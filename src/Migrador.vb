@@ -154,8 +154,8 @@ Public Class Migrador
             'Creamos el adaptador
             Dim dp As DbDataAdapter = myProvider.CreateDataAdapter()
 
-            'Creamos el comando
-            myCommand = myProvider.CreateCommand
+            'Creamos el comando, si no está ya el que tiene los parámetros cargados
+            If myCommand Is Nothing Then myCommand = myProvider.CreateCommand
 
             'Creamos un dataset
             Dim dt As New DataSet
@@ -179,6 +179,8 @@ Public Class Migrador
         Catch ex As Exception
             Throw ex
         Finally
+            ' The next command starts without these parameters.
+            myCommand = Nothing
         End Try
 
     End Sub
@@ -190,16 +192,16 @@ Public Class Migrador
         parametro.ParameterName = name
         parametro.Direction = direction
         parametro.DbType = type
-        ' DBNull is replaced by an empty string, so a null value is never sent as database NULL.
-        ' For a non-string DbType the empty string must still convert.
-        If value Is DBNull.Value Then
+        ' Nothing is sent as DBNull, so a null value reaches the database as NULL.
+        If value Is Nothing Then
 
-            value = ""
+            value = DBNull.Value
         End If
         parametro.Value = value
 
-        ' The parameter goes onto whichever command the last Execute or GetDataTable call created.
-        ' Before either has run, myCommand is Nothing.
+        ' The parameter goes onto the command that the next Execute runs, created here when there is
+        ' none yet.
+        If myCommand Is Nothing Then myCommand = myProvider.CreateCommand
         myCommand.Parameters.Add(parametro)
 
     End Sub
@@ -250,10 +252,9 @@ Public Class Migrador
     ''' Obtiene la cadena de conexion para la base destino
     ''' </summary>
     Private Function GetCadenaFinal() As String
-        ' The text boxes are joined without escaping. A ';' in any of them starts another
-        ' connection-string keyword.
-        Return String.Concat("Data Source=", txtServidor.Text, ";Initial Catalog=", txtBaseFinal.Text, _
-                      ";Integrated Security=False;User Id=", txtUsuario.Text, "; Password=", txtClave.Text)
+        ' The builder quotes a value that holds a ';' or a '=', so each text box stays one keyword's value.
+        Return (New SqlClient.SqlConnectionStringBuilder With {.DataSource = txtServidor.Text, .InitialCatalog = txtBaseFinal.Text, _
+                      .IntegratedSecurity = False, .UserID = txtUsuario.Text, .Password = txtClave.Text}).ConnectionString
 
     End Function
     ''' <summary>
