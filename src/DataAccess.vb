@@ -117,11 +117,8 @@ Public Class DataAccess
     End Sub
 
     Private Sub CreateConnection(ByVal cadena As String)
-        Dim key As String
-        key = cadena
-
         'Esta conexión devuelve la misma conexión construida en el webconfig
-        myConnectionSettings = System.Configuration.ConfigurationManager.ConnectionStrings(key)
+        myConnectionSettings = System.Configuration.ConfigurationManager.ConnectionStrings(cadena)
 
         'Crear la conexión
         myProvider = DbProviderFactories.GetFactory("System.Data.SqlClient")
@@ -273,10 +270,7 @@ Public Class DataAccess
     ''' </summary>
     Public Function GetDataSet(ByVal query As String, ByVal par() As Params) As DataSet
         Try
-            Dim band As Boolean = False
-            If par.Length > 0 Then band = True
-
-            If band Then
+            If par.Length > 0 Then
                 If myConnection.State <> ConnectionState.Open Then myConnection.Open()
                 Dim adapter As DbDataAdapter = myProvider.CreateDataAdapter
                 myCommand = myProvider.CreateCommand
@@ -314,12 +308,9 @@ Public Class DataAccess
     Public Sub Execute(ByVal sp As String, ByVal type As CommandType)
         Try
             If myConnection.State <> ConnectionState.Open Then myConnection.Open()
-            Dim adapter As DbDataAdapter = myProvider.CreateDataAdapter
             myCommand = myProvider.CreateCommand
 
             myCommand.CommandTimeout = _timeout
-
-            Dim ds As New DataSet
 
             myCommand.Connection = myConnection
             If Not myTransaction Is Nothing Then myCommand.Transaction = myTransaction
@@ -491,8 +482,7 @@ Public Class DataAccess
                 cmd.Connection.Open()
                 cerrarConn = True
             End If
-            Dim i As Integer = cmd.ExecuteNonQuery()
-            Return i
+            Return cmd.ExecuteNonQuery()
         Catch ex As Exception
             Throw ex
         Finally
@@ -714,7 +704,7 @@ Public Class DataAccess
         If commandParameters Is Nothing Then
             commandParameters = DiscoverParameterSet(cmd.Connection, cmd.CommandText)
             ParameterCache.CachedParameterSet(cmd.Connection.ConnectionString, cmd.CommandText) = commandParameters
-            commandParameters = CType(ParameterCache.CloneParameters(commandParameters), DbParameter())
+            commandParameters = ParameterCache.CloneParameters(commandParameters)
         End If
         AttachParameters(cmd, commandParameters)
 
