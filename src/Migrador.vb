@@ -151,14 +151,8 @@ Public Class Migrador
                 'Abrimos conexion.
                 Me.myConnection.Open()
             End If
-            'Creamos el adaptador
-            Dim dp As DbDataAdapter = myProvider.CreateDataAdapter()
-
             'Creamos el comando, si no está ya el que tiene los parámetros cargados
             If myCommand Is Nothing Then myCommand = myProvider.CreateCommand
-
-            'Creamos un dataset
-            Dim dt As New DataSet
 
             'Pasamos variables al command
             myCommand.Connection = Me.myConnection
@@ -173,8 +167,7 @@ Public Class Migrador
             myCommand.CommandText = sp
 
 
-            Dim retorno As Integer = myCommand.ExecuteNonQuery
-            Dim txt As String = ""
+            myCommand.ExecuteNonQuery()
 
         Catch ex As Exception
             Throw ex
